@@ -3,14 +3,15 @@ Imports System.Data
 
 
 ''' <summary>
-''' Replaces one attribute value with another across the target group's users. In evaluation mode it
-''' only reports the matches.
+''' Replaces one attribute value with another across the target group's users, or the computer
+''' target group's computers. In evaluation mode it only reports the matches.
 ''' </summary>
 Public Class AttributeCleanup
     Private _AttributeCleanupResultDetails As AttributeCleanupResultDetailList
+    Private _IsComputerCleanup As Boolean
 
-    Public Sub New()
-
+    Public Sub New(Optional ByVal IsComputerCleanup As Boolean = False)
+        _IsComputerCleanup = IsComputerCleanup
     End Sub
 
     Public ReadOnly Property AttributeCleanupResultDetails() As AttributeCleanupResultDetailList
@@ -44,6 +45,7 @@ Public Class AttributeCleanup
 
     Private Function ProcessAClean(ByVal CleanupSet As AttributeCleanupSet, ByVal IsEvaluationOnly As Boolean) As AttributeCleanupResult
         Dim ADH As ADHelper
+        Dim CH As ADComputerHelper = ADComputerHelper.GetInstance
         Dim TargetDT As DataTable
         Dim WhereClause As String
         ADH = ADHelper.GetInstance
@@ -62,7 +64,12 @@ Public Class AttributeCleanup
         WhereClause = WhereClause.Replace("@AttributeName", CleanupSet.AttributeName)
         WhereClause = WhereClause.Replace("@CurrentValue", CleanupSet.CurrentValue)
 
-        TargetDT = ADH.getAccounts(ADH.LDAPRoot, "user", TargetGroupDN, "cn", WhereClause)
+        If _IsComputerCleanup Then
+            TargetGroupDN = If(My.Settings.ComputerManagementTargetGroupCN.Length > 0, "CN=" + My.Settings.ComputerManagementTargetGroupCN + "," + My.Settings.LDAPOUDN, "")
+            TargetDT = CH.getComputers(CH.LDAPRoot, "computer", TargetGroupDN, "cn", WhereClause)
+        Else
+            TargetDT = ADH.getAccounts(ADH.LDAPRoot, "user", TargetGroupDN, "cn", WhereClause)
+        End If
 
         Dim res As AttributeCleanupResult
         Dim Detail As AttributeCleanupResultDetail
@@ -76,7 +83,11 @@ Public Class AttributeCleanup
         For Each dr In TargetDT.Rows
             If Not IsEvaluationOnly Then
                 Try
-                    ADH.SetUserProperty(dr("cn").ToString, CleanupSet.AttributeName, CleanupSet.NewValue)
+                    If _IsComputerCleanup Then
+                        CH.SetUserProperty(dr("cn").ToString, CleanupSet.AttributeName, CleanupSet.NewValue)
+                    Else
+                        ADH.SetUserProperty(dr("cn").ToString, CleanupSet.AttributeName, CleanupSet.NewValue)
+                    End If
                     CountCleaned += 1
                     IsCleaned = True
                     CleanComments = ""

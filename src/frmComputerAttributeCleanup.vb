@@ -67,7 +67,7 @@ Public Class frmComputerAttributeCleanup
         End If
     End Sub
     Private Sub ProcessCleans(ByVal IsEvaluationOnly As Boolean)
-        Dim cleaner As New AttributeCleanup
+        Dim cleaner As New AttributeCleanup(True)
         Dim results As AttributeCleanupResultList = cleaner.ProcessCleans(myCleanupList, IsEvaluationOnly)
         AttributeCleanupResultListBindingSource.DataSource = results
         ' Keep the unfiltered details here, because selecting a result row replaces the grid's

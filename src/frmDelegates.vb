@@ -12,6 +12,7 @@ Public Class frmDelegates
     Private Sub Form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Must be assigned before BuildDefaultView, which reads it.
         _DelegateHelper = Delegates.GetInstance
+        _groupingAttribute = "Delegator"
         With ToolStripComboBoxGroupBy.Items
             .Clear()
             .Add("Delegators to Delegates")
@@ -26,7 +27,7 @@ Public Class frmDelegates
         If e.Node.Tag <> "All" Then
             ' Quotes are doubled so a name containing an apostrophe still forms a valid RowFilter
             ' string literal.
-            dv.RowFilter = "Delegator = '" & Replace(Convert.ToString(e.Node.Tag), "'", "''") & "'"
+            dv.RowFilter = _groupingAttribute & " = '" & Replace(Convert.ToString(e.Node.Tag), "'", "''") & "'"
         End If
         ' Sorting by Delegator first keeps each delegator's delegates together when every row is
         ' shown.
@@ -36,11 +37,18 @@ Public Class frmDelegates
     End Sub
 
     Private Sub ToolStripComboBoxGroupBy_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripComboBoxGroupBy.SelectedIndexChanged
-
+        ' "Delegates to Delegators" lists the delegates in the tree, each with the delegators it acts
+        ' for.
+        If ToolStripComboBoxGroupBy.SelectedIndex = 1 Then
+            _groupingAttribute = "cn"
+        Else
+            _groupingAttribute = "Delegator"
+        End If
+        BuildDefaultView()
     End Sub
 
     Private Sub ToolStripRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripRefresh.Click
-
+        BuildDefaultView()
     End Sub
 
 #End Region
@@ -50,6 +58,9 @@ Public Class frmDelegates
     Private Sub BuildDefaultView()
         Dim ds As DataSet = _DelegateHelper.GetDelegatorsToDelegates
         Dim dv As New DataView(ds.Tables("Delegators"))
+        If _groupingAttribute = "cn" Then
+            dv = New DataView(ds.Tables("Delegates").DefaultView.ToTable(True, "cn"))
+        End If
         dv.Sort = "cn"
         TreeView1.Nodes.Clear()
         For Each drv As DataRowView In dv

@@ -3,8 +3,15 @@ Public Class frmHierarchy
     Private _Items As ITargetItems
     Private _groupingAttribute As String
 
+    ''' <summary>
+    ''' The items the window shows; frmComputerHierarchy gives the computers.
+    ''' </summary>
+    Protected Overridable Function CreateItems() As ITargetItems
+        Return New TargetAccounts
+    End Function
+
     Private Sub frmHierarchy_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        _Items = New TargetAccounts
+        _Items = CreateItems()
         BuildDefaultView()
     End Sub
 
