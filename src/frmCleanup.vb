@@ -30,19 +30,19 @@ Public Class frmCleanup
     End Function
 
     Private Sub btnMarkPendingDisable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMarkPendingDisable.Click
-        ProcessSelected(dgvStale, "mark as pending disable", AddressOf _Cleaner.MarkAsPendingDisable)
+        ProcessSelected(dgvStale, "Mark the {0} selected {1} as pending disable?", AddressOf _Cleaner.MarkAsPendingDisable)
     End Sub
 
     Private Sub btnDisable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDisable.Click
-        ProcessSelected(dgvDisable, "disable", AddressOf _Cleaner.DisableItem)
+        ProcessSelected(dgvDisable, "Disable the {0} selected {1}?", AddressOf _Cleaner.DisableItem)
     End Sub
 
     ''' <summary>
     ''' Asks first, then hands each selected row's cn and dates to the cleaner and reloads the lists.
     ''' A date that is DBNull is left out.
     ''' </summary>
-    Private Sub ProcessSelected(ByVal Grid As DataGridView, ByVal Action As String, ByVal Process As Action(Of String, Date, Date))
-        Dim Msg As String = "Are you sure you want to " & Action & " the " & Grid.SelectedRows.Count & " selected " & _Cleaner.ItemName & "?"
+    Private Sub ProcessSelected(ByVal Grid As DataGridView, ByVal Question As String, ByVal Process As Action(Of String, Date, Date))
+        Dim Msg As String = String.Format(Question, Grid.SelectedRows.Count, _Cleaner.ItemName)
         If Grid.SelectedRows.Count = 0 OrElse MessageBox.Show(Msg, Application.ProductName, MessageBoxButtons.YesNo) <> Windows.Forms.DialogResult.Yes Then
             Return
         End If

@@ -45,7 +45,7 @@ Partial Class frmSettings
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(484, 420)
+        Me.ClientSize = New System.Drawing.Size(440, 360)
         Me.Controls.Add(Me.PropertyGrid1)
         Me.Controls.Add(Me.btnSave)
         Me.Name = "frmSettings"
