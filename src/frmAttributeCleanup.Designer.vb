@@ -31,6 +31,7 @@ Partial Class frmAttributeCleanup
         Me.CurrentValueDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.NewValueDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.AttributeCleanupListBindingSource = New System.Windows.Forms.BindingSource(Me.components)
+        Me.BindingNavigator1 = New System.Windows.Forms.BindingNavigator(True)
         Me.TabPage2 = New System.Windows.Forms.TabPage()
         Me.TableLayoutPanel2 = New System.Windows.Forms.TableLayoutPanel()
         Me.Panel1 = New System.Windows.Forms.Panel()
@@ -103,6 +104,7 @@ Partial Class frmAttributeCleanup
         Me.TableLayoutPanel1.ColumnCount = 1
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.TableLayoutPanel1.Controls.Add(Me.DataGridView1, 0, 1)
+        Me.TableLayoutPanel1.Controls.Add(Me.BindingNavigator1, 0, 0)
         Me.TableLayoutPanel1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(3, 3)
         Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
@@ -113,8 +115,15 @@ Partial Class frmAttributeCleanup
         Me.TableLayoutPanel1.Size = New System.Drawing.Size(491, 298)
         Me.TableLayoutPanel1.TabIndex = 1
         '
+        'BindingNavigator1
+        '
+        Me.BindingNavigator1.BindingSource = Me.AttributeCleanupListBindingSource
+        Me.BindingNavigator1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.BindingNavigator1.Name = "BindingNavigator1"
+        '
         'DataGridView1
         '
+        Me.DataGridView1.AllowUserToAddRows = False
         Me.DataGridView1.AutoGenerateColumns = False
         Me.DataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.AttributeNameDataGridViewTextBoxColumn, Me.CurrentValueDataGridViewTextBoxColumn, Me.NewValueDataGridViewTextBoxColumn})
@@ -145,7 +154,7 @@ Partial Class frmAttributeCleanup
         '
         'AttributeCleanupListBindingSource
         '
-        Me.AttributeCleanupListBindingSource.DataSource = GetType(Global.ADSupportTools.AttributeCleanupList)
+        Me.AttributeCleanupListBindingSource.DataSource = GetType(Global.ADSupportTools.AttributeCleanupSet)
         '
         'TabPage2
         '
@@ -272,10 +281,11 @@ Partial Class frmAttributeCleanup
         '
         'AttributeCleanupResultListBindingSource
         '
-        Me.AttributeCleanupResultListBindingSource.DataSource = GetType(Global.ADSupportTools.AttributeCleanupResultList)
+        Me.AttributeCleanupResultListBindingSource.DataSource = GetType(Global.ADSupportTools.AttributeCleanupResult)
         '
         'dgvCleanupResultDetails
         '
+        Me.dgvCleanupResultDetails.AllowUserToAddRows = False
         Me.dgvCleanupResultDetails.AutoGenerateColumns = False
         Me.dgvCleanupResultDetails.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dgvCleanupResultDetails.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.CommonNameDataGridViewTextBoxColumn, Me.AttributeNameDataGridViewTextBoxColumn2, Me.CurrentValueDataGridViewTextBoxColumn2, Me.NewValueDataGridViewTextBoxColumn2, Me.IsCleanedDataGridViewCheckBoxColumn, Me.CleanCommentsDataGridViewTextBoxColumn})
@@ -324,7 +334,7 @@ Partial Class frmAttributeCleanup
         '
         'AttributeCleanupResultDetailListBindingSource
         '
-        Me.AttributeCleanupResultDetailListBindingSource.DataSource = GetType(Global.ADSupportTools.AttributeCleanupResultDetailList)
+        Me.AttributeCleanupResultDetailListBindingSource.DataSource = GetType(Global.ADSupportTools.AttributeCleanupResultDetail)
         '
         'ToolStripContainer1
         '
@@ -401,6 +411,7 @@ Partial Class frmAttributeCleanup
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents BindingNavigator1 As System.Windows.Forms.BindingNavigator
     Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
     Friend WithEvents AttributeNameDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents CurrentValueDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn

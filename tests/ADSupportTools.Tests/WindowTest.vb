@@ -83,7 +83,7 @@ Public MustInherit Class WindowTest
     ''' The values of one column in the order the grid shows them.
     ''' </summary>
     Protected Shared Function Column(ByVal Grid As DataGridView, Optional ByVal Name As String = "cn") As String()
-        Return Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) Convert.ToString(r.Cells(Name).Value)).ToArray
+        Return Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) Convert.ToString(r.Cells(Name).Value)).ToArray
     End Function
 
     Protected Shared Sub SelectRows(ByVal Grid As DataGridView, ByVal ParamArray Names() As String)
