@@ -3,7 +3,6 @@
 Namespace System.DirectoryServices
 
     Public Enum AuthenticationTypes
-        None = 0
         Secure = 1
     End Enum
 
