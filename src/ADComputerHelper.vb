@@ -143,6 +143,7 @@ Public Class ADComputerHelper
         Dim directoryResultTable As DataTable = getSchemaTable(PropertiesCSV)
 
         IterateResults(directoryResults, directoryResultTable)
+        directoryResults.Dispose()
 
         ds.Dispose()
         de.Dispose()
@@ -192,6 +193,10 @@ Public Class ADComputerHelper
             GroupEntry.Invoke("Add", New Object() {UserEntry.Path})
             GroupEntry.CommitChanges()
         End If
+        UserEntry.Dispose()
+        GroupEntry.Dispose()
+        ds.Dispose()
+        de.Dispose()
     End Sub
 
     Public Function IsMemberOfGroup(ByVal GroupCN As String, ByVal UserCN As String) As Boolean
@@ -226,6 +231,10 @@ Public Class ADComputerHelper
 
         Dim UserEntry As DirectoryEntry = New DirectoryEntry(userResult.Path)
         Dim bIsMember As Boolean = Convert.ToBoolean(GroupEntry.Invoke("IsMember", New Object() {UserEntry.Path}))
+        UserEntry.Dispose()
+        GroupEntry.Dispose()
+        ds.Dispose()
+        de.Dispose()
 
         Return bIsMember
     End Function
@@ -343,6 +352,9 @@ Public Class ADComputerHelper
 
         Dim UserEntry As DirectoryEntry = New DirectoryEntry(directoryResults.Path)
         SetProperty(UserEntry, PropertyName, PropertyValue)
+        UserEntry.Dispose()
+        ds.Dispose()
+        de.Dispose()
 
     End Sub
 
@@ -366,6 +378,9 @@ Public Class ADComputerHelper
         'userAccountControl	0x0002	Account is disabled
         UserEntry.Properties("userAccountControl").Value = CInt(UserEntry.Properties("userAccountControl").Value) Or 2
         UserEntry.CommitChanges()
+        UserEntry.Dispose()
+        ds.Dispose()
+        de.Dispose()
     End Sub
 
     Public Sub AppendComment(ByVal UserCN As String, ByVal NewComment As String)
@@ -396,6 +411,9 @@ Public Class ADComputerHelper
             UserEntry.Properties("info").Add(NewComment)
         End If
         UserEntry.CommitChanges()
+        UserEntry.Dispose()
+        ds.Dispose()
+        de.Dispose()
     End Sub
 
 

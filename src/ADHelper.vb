@@ -48,7 +48,7 @@ Public Class ADHelper
     ''' Each filter metacharacter becomes a backslash and two hex digits, so "a*b" is matched
     ''' literally as "a\2ab" instead of as a wildcard. A Nothing value comes back as Nothing.
     ''' </summary>
-    Private Shared Function EscapeLdapFilterValue(ByVal Value As String) As String
+    Friend Shared Function EscapeLdapFilterValue(ByVal Value As String) As String
         If Value Is Nothing Then
             Return Value
         End If
@@ -172,6 +172,7 @@ Public Class ADHelper
 
         DT = getSchemaTable(PropertiesCSV)
         IterateResults(results, DT)
+        results.Dispose()
 
         search.Dispose()
         rootEntry.Dispose()
@@ -211,6 +212,10 @@ Public Class ADHelper
             objGroup.Invoke("Add", New Object() {objUser.Path})
             objGroup.CommitChanges()
         End If
+        objUser.Dispose()
+        objGroup.Dispose()
+        search.Dispose()
+        rootEntry.Dispose()
 
     End Sub
 
@@ -242,6 +247,10 @@ Public Class ADHelper
         objUser = New DirectoryEntry(resU.Path)
 
         bMember = Convert.ToBoolean(objGroup.Invoke("IsMember", New Object() {objUser.Path}))
+        objUser.Dispose()
+        objGroup.Dispose()
+        search.Dispose()
+        rootEntry.Dispose()
         Return bMember
 
     End Function
@@ -377,6 +386,9 @@ Public Class ADHelper
         objResult1 = search.FindOne
         objDE1 = New DirectoryEntry(objResult1.Path)
         SetProperty(objDE1, PropertyName, PropertyValue)
+        objDE1.Dispose()
+        search.Dispose()
+        rootEntry.Dispose()
     End Sub
 
     Public Sub DisableAccount(ByVal UserCN As String)
@@ -393,8 +405,11 @@ Public Class ADHelper
         End With
         objResult1 = search.FindOne
         objDE1 = objResult1.GetDirectoryEntry
-        objDE1.Properties("userAccountControl").Value = 2
+        objDE1.Properties("userAccountControl").Value = CInt(objDE1.Properties("userAccountControl").Value) Or 2
         objDE1.CommitChanges()
+        objDE1.Dispose()
+        search.Dispose()
+        rootEntry.Dispose()
     End Sub
 
     Public Sub AppendComment(ByVal UserCN As String, ByVal NewComment As String)
@@ -421,6 +436,9 @@ Public Class ADHelper
             objDE1.Properties("info").Add(NewComment)
         End If
         objDE1.CommitChanges()
+        objDE1.Dispose()
+        search.Dispose()
+        rootEntry.Dispose()
 
 
     End Sub

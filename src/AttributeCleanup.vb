@@ -59,10 +59,11 @@ Public Class AttributeCleanup
 
 
         ' Example: attribute "department" and current value "Sales" give (department=Sales), which
-        ' is added to the target group search.
+        ' is added to the target group search. Both are escaped, so "Sales (EMEA)" or "*" is matched
+        ' as written.
         WhereClause = "(@AttributeName=@CurrentValue)"
-        WhereClause = WhereClause.Replace("@AttributeName", CleanupSet.AttributeName)
-        WhereClause = WhereClause.Replace("@CurrentValue", CleanupSet.CurrentValue)
+        WhereClause = WhereClause.Replace("@AttributeName", ADHelper.EscapeLdapFilterValue(CleanupSet.AttributeName))
+        WhereClause = WhereClause.Replace("@CurrentValue", ADHelper.EscapeLdapFilterValue(CleanupSet.CurrentValue))
 
         If _IsComputerCleanup Then
             TargetGroupDN = If(My.Settings.ComputerManagementTargetGroupCN.Length > 0, "CN=" + My.Settings.ComputerManagementTargetGroupCN + "," + My.Settings.LDAPOUDN, "")

@@ -17,9 +17,9 @@ Public Class frmAttributeCleanup
     Private Sub frm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim CleanUpSerializer As New System.Xml.Serialization.XmlSerializer(GetType(AttributeCleanupList))
         ' The rules file must already exist, because FileMode.Open does not create it.
-        Dim myFileStream As New System.IO.FileStream(My.Settings.UserManagementAttributeCleanupSetPath, IO.FileMode.Open)
-        myCleanupList = CType(CleanUpSerializer.Deserialize(myFileStream), AttributeCleanupList)
-        myFileStream.Close()
+        Using myFileStream As New System.IO.FileStream(My.Settings.UserManagementAttributeCleanupSetPath, IO.FileMode.Open)
+            myCleanupList = CType(CleanUpSerializer.Deserialize(myFileStream), AttributeCleanupList)
+        End Using
         AttributeCleanupListBindingSource.DataSource = myCleanupList
 
         ToolStripStatusLabel1.Text = myCleanupList.Count & " clean up sets"

@@ -16,11 +16,10 @@ Public Class frmComputerAttributeCleanup
     End Sub
     Private Sub frm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If File.Exists(My.Settings.ComputerManagementAttributeCleanupSetPath) Then
-            Dim fs As FileStream
             Dim _deserializer As New XmlSerializer(GetType(AttributeCleanupList))
-            fs = New FileStream(My.Settings.ComputerManagementAttributeCleanupSetPath, FileMode.Open)
-            myCleanupList = CType(_deserializer.Deserialize(fs), AttributeCleanupList)
-            fs.Close()
+            Using fs As New FileStream(My.Settings.ComputerManagementAttributeCleanupSetPath, FileMode.Open)
+                myCleanupList = CType(_deserializer.Deserialize(fs), AttributeCleanupList)
+            End Using
         Else
             myCleanupList = New AttributeCleanupList
         End If

@@ -20,12 +20,12 @@ Public Class frmHierarchy
         ' value.
         If e.Node.Tag.ToString.StartsWith("Group") Then
             Dim dv As DataView
-            Dim strGroup As String = e.Node.Tag.ToString.Replace("Group-", "")
+            Dim strGroup As String = e.Node.Tag.ToString.Substring("Group-".Length)
             ' The "<Not Set>" node maps back to an empty string, so the filter below matches both
             ' null and empty values.
-            strGroup = strGroup.Replace("<Not Set>", "")
+            If strGroup = "<Not Set>" Then strGroup = ""
             dv = New DataView(_Items.DataSet.Tables(_Items.CoreTableName))
-            Dim filterExpression As String = "ISNULL(@GroupingAttribute,'') = '@GroupValue'"
+            Dim filterExpression As String = "ISNULL([@GroupingAttribute],'') = '@GroupValue'"
             filterExpression = filterExpression.Replace("@GroupingAttribute", _groupingAttribute)
             ' Doubling quotes keeps the value a single RowFilter literal; O'Neil becomes
             ' 'O''Neil'.
@@ -68,6 +68,7 @@ Public Class frmHierarchy
         dv.Sort = "cn"
         DataGridView1.DataSource = dv
         DetailsStatusLabel.Text = dv.Count & " " & _Items.ItemName
+        TreeView1.Nodes.Clear()
 
         ' The combo is refilled with every column of the core table, so any column can be chosen
         ' for grouping.

@@ -149,7 +149,7 @@ Partial Class frmMain
         Me.mnuComputersStaleComputers.Image = CType(resources.GetObject("mnuComputersStaleComputers.Image"), System.Drawing.Image)
         Me.mnuComputersStaleComputers.ImageTransparentColor = System.Drawing.Color.Black
         Me.mnuComputersStaleComputers.Name = "mnuComputersStaleComputers"
-        Me.mnuComputersStaleComputers.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
+        Me.mnuComputersStaleComputers.ShortcutKeys = CType(((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
         Me.mnuComputersStaleComputers.Size = New System.Drawing.Size(201, 22)
         Me.mnuComputersStaleComputers.Text = "&Stale Computers"
         '
@@ -158,7 +158,7 @@ Partial Class frmMain
         Me.mnuComputersHierarchy.Image = CType(resources.GetObject("mnuComputersHierarchy.Image"), System.Drawing.Image)
         Me.mnuComputersHierarchy.ImageTransparentColor = System.Drawing.Color.Black
         Me.mnuComputersHierarchy.Name = "mnuComputersHierarchy"
-        Me.mnuComputersHierarchy.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys)
+        Me.mnuComputersHierarchy.ShortcutKeys = CType(((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys)
         Me.mnuComputersHierarchy.Size = New System.Drawing.Size(201, 22)
         Me.mnuComputersHierarchy.Text = "&Hierarchy"
         '

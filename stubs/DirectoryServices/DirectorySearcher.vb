@@ -44,6 +44,7 @@ Namespace System.DirectoryServices
 
     Public Class SearchResultCollection
         Inherits ReadOnlyCollection(Of SearchResult)
+        Implements IDisposable
 
         Private ReadOnly _PropertiesLoaded() As String
 
@@ -57,6 +58,9 @@ Namespace System.DirectoryServices
                 Return _PropertiesLoaded
             End Get
         End Property
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
     Public Class SearchResult

@@ -74,4 +74,11 @@ Public Class AttributeCleanupTests
         File.Delete(RulesPath)
     End Sub
 
+    <Fact>
+    Public Sub RuleValuesAreMatchedAsWritten()
+        ADHelper.GetInstance.SetUserProperty("Grace Green", "department", "Sales (EMEA)")
+        Dim Rules As New AttributeCleanupList From {New AttributeCleanupSet("department", "Sales (EMEA)", "EMEA Sales")}
+        Assert.Equal(1, New AttributeCleanup().ProcessCleans(Rules, True).Single.NumberFound)
+    End Sub
+
 End Class

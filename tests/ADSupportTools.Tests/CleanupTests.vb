@@ -21,7 +21,8 @@ Public Class CleanupTests
 
         SelectRows(frm.dgvDisable, "Erin Evans")
         Answering(Sub() frm.btnDisable.PerformClick())
-        Assert.Equal(2, CInt(Attribute("Erin Evans", "userAccountControl")) And 2)
+        ' The disabled flag is added to the normal-account flag, not put in its place.
+        Assert.Equal(514, CInt(Attribute("Erin Evans", "userAccountControl")))
         Dim Info As String = Attribute("Erin Evans", "info")
         Assert.StartsWith(Date.Today.ToString & " - disabled user account", Info)
         Assert.EndsWith(vbCrLf & "2020-01-10 - contractor, contract ended", Info)
