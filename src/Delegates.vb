@@ -38,7 +38,7 @@ Public Class Delegates
         delegatePairs.Columns.Add("Delegator")
         delegatePairs.Columns.Add("cn")
         For Each delegator As DataRow In delegators.Rows
-            Dim found As DataTable = h.getAccounts(h.LDAPRoot, "user", "", "cn,sn,givenname,SAMAccountName,mail,initials", "(publicDelegatesBL=" & delegator("distinguishedName") & ")")
+            Dim found As DataTable = h.getAccounts(h.LDAPRoot, "user", "", "cn,sn,givenname,SAMAccountName,mail,initials", "(publicDelegatesBL=" & ADHelper.EscapeLdapFilterValue(delegator("distinguishedName")) & ")")
             found.TableName = delegatePairs.TableName
             found.Columns.Add("Delegator")
             For Each dr As DataRow In found.Rows

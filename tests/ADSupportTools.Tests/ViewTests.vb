@@ -66,6 +66,12 @@ Public Class ViewTests
         File.WriteAllText(DirectoryPath, File.ReadAllText(DirectoryPath).Replace("cn: Dave Dunn" & vbLf, "cn: Dave Dunn" & vbLf & "publicDelegatesBL: CN=Carol Cole,OU=Managed,DC=example,DC=local" & vbLf))
         frm.ToolStripRefresh.PerformClick()
         Assert.Equal({"Bob Baker", "Dave Dunn", "Grace Green", "All"}, NodeTexts(frm.TreeView1))
+
+        ' A delegator's name is matched as written, parentheses and all.
+        File.WriteAllText(DirectoryPath, File.ReadAllText(DirectoryPath).Replace("Carol Cole", "Carol Cole (IT)"))
+        frm.ToolStripRefresh.PerformClick()
+        ClickNode(frm.TreeView1, "Dave Dunn")
+        Assert.Equal({"Carol Cole (IT)"}, Column(frm.DataGridView1, "Delegator"))
     End Sub
 
 End Class
