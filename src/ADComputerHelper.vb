@@ -10,12 +10,9 @@ Public Class ADComputerHelper
 
     Private Shared _adHelper As ADComputerHelper
     Public Shared Function GetInstance() As ADComputerHelper
-        Try
-            If _adHelper Is Nothing Then
-                _adHelper = New ADComputerHelper()
-            End If
-        Finally
-        End Try
+        If _adHelper Is Nothing Then
+            _adHelper = New ADComputerHelper()
+        End If
 
         Return _adHelper
     End Function

@@ -15,14 +15,9 @@ Public Class ADHelper
     ''' calls.
     ''' </summary>
     Public Shared Function GetInstance() As ADHelper
-        Try
-            If _adHelper Is Nothing Then
-                _adHelper = New ADHelper
-            End If
-
-        Finally
-
-        End Try
+        If _adHelper Is Nothing Then
+            _adHelper = New ADHelper
+        End If
 
         Return _adHelper
 

@@ -13,12 +13,9 @@ Public Class AccountCleaner
     ''' Creates the instance on the first call and returns the same object on every later call.
     ''' </summary>
     Public Shared Function GetInstance() As AccountCleaner
-        Try
-            If _accountCleaner Is Nothing Then
-                _accountCleaner = New AccountCleaner()
-            End If
-        Finally
-        End Try
+        If _accountCleaner Is Nothing Then
+            _accountCleaner = New AccountCleaner()
+        End If
 
         Return _accountCleaner
     End Function
