@@ -162,12 +162,12 @@ Public Class ADComputerHelper
         End With
 
 
-        Dim directoryResults As SearchResult
-        directoryResults = ds.FindOne
+        Dim groupResult As SearchResult
+        groupResult = ds.FindOne
 
         ' The first entry with this cn anywhere under LDAPRoot is used, whatever its class. If
         ' nothing matches, FindOne returns Nothing and this line throws.
-        Dim GroupEntry As New DirectoryEntry(directoryResults.Path)
+        Dim GroupEntry As New DirectoryEntry(groupResult.Path)
 
         ' The same searcher is reused for the user lookup. Only the filter changes.
         With ds
@@ -210,10 +210,10 @@ Public Class ADComputerHelper
         End With
 
 
-        Dim directoryResults As SearchResult
-        directoryResults = ds.FindOne
+        Dim groupResult As SearchResult
+        groupResult = ds.FindOne
 
-        Dim GroupEntry As New DirectoryEntry(directoryResults.Path)
+        Dim GroupEntry As New DirectoryEntry(groupResult.Path)
 
         With ds
             .SearchRoot = de
@@ -344,10 +344,10 @@ Public Class ADComputerHelper
         End With
 
 
-        Dim directoryResults As SearchResult
-        directoryResults = ds.FindOne
+        Dim userResult As SearchResult
+        userResult = ds.FindOne
 
-        Dim UserEntry As DirectoryEntry = New DirectoryEntry(directoryResults.Path)
+        Dim UserEntry As DirectoryEntry = New DirectoryEntry(userResult.Path)
         SetProperty(UserEntry, PropertyName, PropertyValue)
         UserEntry.Dispose()
         ds.Dispose()
@@ -368,10 +368,10 @@ Public Class ADComputerHelper
         End With
 
 
-        Dim directoryResults As SearchResult
-        directoryResults = ds.FindOne
+        Dim userResult As SearchResult
+        userResult = ds.FindOne
 
-        Dim UserEntry As DirectoryEntry = directoryResults.GetDirectoryEntry
+        Dim UserEntry As DirectoryEntry = userResult.GetDirectoryEntry
         'userAccountControl	0x0002	Account is disabled
         UserEntry.Properties("userAccountControl").Value = CInt(UserEntry.Properties("userAccountControl").Value) Or 2
         UserEntry.CommitChanges()
@@ -395,10 +395,10 @@ Public Class ADComputerHelper
         End With
 
 
-        Dim directoryResults As SearchResult
-        directoryResults = ds.FindOne
+        Dim userResult As SearchResult
+        userResult = ds.FindOne
 
-        Dim UserEntry As DirectoryEntry = New DirectoryEntry(directoryResults.Path)
+        Dim UserEntry As DirectoryEntry = New DirectoryEntry(userResult.Path)
 
         If UserEntry.Properties.Contains("info") Then
             ' The newest comment goes first, with the existing text kept below it. For example,

@@ -177,9 +177,9 @@ Public Class ADHelper
     Public Sub AddUserToGroup(ByVal GroupCN As String, ByVal UserCN As String)
         Dim rootEntry As New DirectoryEntry(LDAPRoot)
         Dim search As New DirectorySearcher()
-        Dim resLS As SearchResult
+        Dim resGroup As SearchResult
         Dim objGroup As DirectoryEntry
-        Dim resU As SearchResult
+        Dim resUser As SearchResult
         Dim objUser As DirectoryEntry
         Dim bMember As Boolean
         With search
@@ -189,8 +189,8 @@ Public Class ADHelper
         End With
         ' FindOne takes the first match only. It returns Nothing when the cn is absent, which ends
         ' in an exception on the next line. A group and a user sharing a cn cannot be told apart.
-        resLS = search.FindOne
-        objGroup = New DirectoryEntry(resLS.Path)
+        resGroup = search.FindOne
+        objGroup = New DirectoryEntry(resGroup.Path)
 
         ' The same searcher is reused, and only its filter changes.
         With search
@@ -198,8 +198,8 @@ Public Class ADHelper
             .Filter = "(cn=" + EscapeLdapFilterValue(UserCN) + ")"
             .PageSize = 50
         End With
-        resU = search.FindOne
-        objUser = New DirectoryEntry(resU.Path)
+        resUser = search.FindOne
+        objUser = New DirectoryEntry(resUser.Path)
 
         ' Checking first means a repeat call for an existing member changes nothing.
         bMember = Convert.ToBoolean(objGroup.Invoke("IsMember", New Object() {objUser.Path}))
@@ -220,9 +220,9 @@ Public Class ADHelper
     Public Function IsMemberOfGroup(ByVal GroupCN As String, ByVal UserCN As String) As Boolean
         Dim rootEntry As New DirectoryEntry(LDAPRoot)
         Dim search As New DirectorySearcher()
-        Dim resLS As SearchResult
+        Dim resGroup As SearchResult
         Dim objGroup As DirectoryEntry
-        Dim resU As SearchResult
+        Dim resUser As SearchResult
         Dim objUser As DirectoryEntry
         Dim bMember As Boolean
         With search
@@ -230,16 +230,16 @@ Public Class ADHelper
             .Filter = "(cn=" + EscapeLdapFilterValue(GroupCN) + ")"
             .PageSize = 50
         End With
-        resLS = search.FindOne
-        objGroup = New DirectoryEntry(resLS.Path)
+        resGroup = search.FindOne
+        objGroup = New DirectoryEntry(resGroup.Path)
 
         With search
             .SearchRoot = rootEntry
             .Filter = "(cn=" + EscapeLdapFilterValue(UserCN) + ")"
             .PageSize = 50
         End With
-        resU = search.FindOne
-        objUser = New DirectoryEntry(resU.Path)
+        resUser = search.FindOne
+        objUser = New DirectoryEntry(resUser.Path)
 
         bMember = Convert.ToBoolean(objGroup.Invoke("IsMember", New Object() {objUser.Path}))
         objUser.Dispose()
@@ -370,18 +370,18 @@ Public Class ADHelper
         Dim rootEntry As New DirectoryEntry(LDAPRoot)
         rootEntry.AuthenticationType = AuthenticationTypes.Secure
         Dim search As New DirectorySearcher()
-        Dim objResult1 As SearchResult
-        Dim objDE1 As DirectoryEntry
+        Dim resUser As SearchResult
+        Dim objUser As DirectoryEntry
 
         With search
             .SearchRoot = rootEntry
             .Filter = "(cn=" + EscapeLdapFilterValue(UserCN) + ")"
             .PageSize = 50
         End With
-        objResult1 = search.FindOne
-        objDE1 = New DirectoryEntry(objResult1.Path)
-        SetProperty(objDE1, PropertyName, PropertyValue)
-        objDE1.Dispose()
+        resUser = search.FindOne
+        objUser = New DirectoryEntry(resUser.Path)
+        SetProperty(objUser, PropertyName, PropertyValue)
+        objUser.Dispose()
         search.Dispose()
         rootEntry.Dispose()
     End Sub
@@ -390,19 +390,19 @@ Public Class ADHelper
         Dim rootEntry As New DirectoryEntry(LDAPRoot)
         rootEntry.AuthenticationType = AuthenticationTypes.Secure
         Dim search As New DirectorySearcher()
-        Dim objResult1 As SearchResult
-        Dim objDE1 As DirectoryEntry
+        Dim resUser As SearchResult
+        Dim objUser As DirectoryEntry
 
         With search
             .SearchRoot = rootEntry
             .Filter = "(cn=" + EscapeLdapFilterValue(UserCN) + ")"
             .CacheResults = False
         End With
-        objResult1 = search.FindOne
-        objDE1 = objResult1.GetDirectoryEntry
-        objDE1.Properties("userAccountControl").Value = CInt(objDE1.Properties("userAccountControl").Value) Or 2
-        objDE1.CommitChanges()
-        objDE1.Dispose()
+        resUser = search.FindOne
+        objUser = resUser.GetDirectoryEntry
+        objUser.Properties("userAccountControl").Value = CInt(objUser.Properties("userAccountControl").Value) Or 2
+        objUser.CommitChanges()
+        objUser.Dispose()
         search.Dispose()
         rootEntry.Dispose()
     End Sub
@@ -412,26 +412,26 @@ Public Class ADHelper
         Dim rootEntry As New DirectoryEntry(LDAPRoot)
         rootEntry.AuthenticationType = AuthenticationTypes.Secure
         Dim search As New DirectorySearcher()
-        Dim objResult1 As SearchResult
-        Dim objDE1 As DirectoryEntry
+        Dim resUser As SearchResult
+        Dim objUser As DirectoryEntry
 
         With search
             .SearchRoot = rootEntry
             .Filter = "(cn=" + EscapeLdapFilterValue(UserCN) + ")"
             .PageSize = 50
         End With
-        objResult1 = search.FindOne
-        objDE1 = New DirectoryEntry(objResult1.Path)
+        resUser = search.FindOne
+        objUser = New DirectoryEntry(resUser.Path)
 
-        If objDE1.Properties.Contains("info") Then
+        If objUser.Properties.Contains("info") Then
             ' The new note goes on top: info "old" plus comment "new" becomes "new", CRLF, "old".
             ' When info is absent it is created with just the new note.
-            objDE1.Properties("info")(0) = NewComment + vbCrLf & objDE1.Properties("info")(0)
+            objUser.Properties("info")(0) = NewComment + vbCrLf & objUser.Properties("info")(0)
         Else
-            objDE1.Properties("info").Add(NewComment)
+            objUser.Properties("info").Add(NewComment)
         End If
-        objDE1.CommitChanges()
-        objDE1.Dispose()
+        objUser.CommitChanges()
+        objUser.Dispose()
         search.Dispose()
         rootEntry.Dispose()
 
