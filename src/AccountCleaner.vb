@@ -43,12 +43,12 @@ Public Class AccountCleaner
     ''' </summary>
     Public ReadOnly Property ExcludedGroupsFilter As String Implements ICleaner.ExcludedGroupsFilter
         Get
-            Dim VBS As My.MySettings = My.MySettings.Default
-            Dim _excludedGroups As System.Collections.Specialized.StringCollection = VBS.UserManagementAttributeCleanupExcludedGroups
+            Dim settings As My.MySettings = My.MySettings.Default
+            Dim excludedGroups As System.Collections.Specialized.StringCollection = settings.UserManagementAttributeCleanupExcludedGroups
             Dim groupCN As String
             Dim result As String = ""
-            For Each groupCN In _excludedGroups
-                result += "(!memberof=CN=" & groupCN & "," & VBS.LDAPOUDN & ")"
+            For Each groupCN In excludedGroups
+                result += "(!memberof=CN=" & groupCN & "," & settings.LDAPOUDN & ")"
             Next
 
             Return result
@@ -61,15 +61,15 @@ Public Class AccountCleaner
     ''' </summary>
     Public ReadOnly Property StaleLogonDate As Date Implements ICleaner.StaleLogonDate
         Get
-            Dim VBS As My.MySettings = My.MySettings.Default
-            Return DateAdd(DateInterval.Day, VBS.UserManagementStaleLogonDays * -1, Date.Now)
+            Dim settings As My.MySettings = My.MySettings.Default
+            Return DateAdd(DateInterval.Day, settings.UserManagementStaleLogonDays * -1, Date.Now)
         End Get
     End Property
 
     Public ReadOnly Property StaleModifiedDate As Date Implements ICleaner.StaleModifiedDate
         Get
-            Dim VBS As My.MySettings = My.MySettings.Default
-            Return DateAdd(DateInterval.Day, VBS.UserManagementStaleModifiedDays * -1, Date.Now)
+            Dim settings As My.MySettings = My.MySettings.Default
+            Return DateAdd(DateInterval.Day, settings.UserManagementStaleModifiedDays * -1, Date.Now)
         End Get
     End Property
 
@@ -81,12 +81,12 @@ Public Class AccountCleaner
         Dim h As ADHelper = ADHelper.GetInstance
         Dim targetOU As String
 
-        Dim VBS As My.MySettings = My.MySettings.Default
+        Dim settings As My.MySettings = My.MySettings.Default
 
         'The target group is selected in the management form. A blank group indicates all users in the OU
 
-        If VBS.UserManagementTargetGroupCN.Length > 0 Then
-            targetOU = "CN=" & VBS.UserManagementTargetGroupCN & "," & VBS.LDAPOUDN
+        If settings.UserManagementTargetGroupCN.Length > 0 Then
+            targetOU = "CN=" & settings.UserManagementTargetGroupCN & "," & settings.LDAPOUDN
         Else
             'Select all users in the root of the OU
             targetOU = ""
@@ -126,14 +126,14 @@ Public Class AccountCleaner
         Dim h As ADHelper = ADHelper.GetInstance
         Dim targetOU As String
 
-        Dim VBS As My.MySettings = My.MySettings.Default
+        Dim settings As My.MySettings = My.MySettings.Default
 
         'The target group is selected in the management form. A blank group indicates all users in the OU
         'The pending disable group is defined in the user management form. Its purpose is to easily identify and report on accounts that
         'have already been flagged as no longer being actively used
 
-        If VBS.UserManagementTargetGroupCN.Length > 0 Then
-            targetOU = "CN=" & VBS.UserManagementTargetGroupCN & "," & VBS.LDAPOUDN
+        If settings.UserManagementTargetGroupCN.Length > 0 Then
+            targetOU = "CN=" & settings.UserManagementTargetGroupCN & "," & settings.LDAPOUDN
         Else
             'Select all users in the root of the OU
             targetOU = ""
@@ -149,7 +149,7 @@ Public Class AccountCleaner
         Dim pendingDisableGroupDN As String
         ' The pending disable group is assumed to sit directly under LDAPOUDN, the same as the
         ' target group.
-        pendingDisableGroupDN = "CN=" & VBS.UserManagementPendingDisableGroupCN & "," & VBS.LDAPOUDN
+        pendingDisableGroupDN = "CN=" & settings.UserManagementPendingDisableGroupCN & "," & settings.LDAPOUDN
 
         ' The search is limited to pending disable group members, not to the target group. The
         ' target group setting therefore does not narrow this list.
@@ -175,14 +175,14 @@ Public Class AccountCleaner
         Dim h As ADHelper = ADHelper.GetInstance
         Dim targetOU As String
 
-        Dim VBS As My.MySettings = My.MySettings.Default
+        Dim settings As My.MySettings = My.MySettings.Default
 
         'The target group is selected in the management form. A blank group indicates all users in the OU
         'The pending disable group is defined in the user management form. Its purpose is to easily identify and report on accounts that
         'have already been flagged as no longer being actively used
 
-        If VBS.UserManagementTargetGroupCN.Length > 0 Then
-            targetOU = "CN=" & VBS.UserManagementTargetGroupCN & "," & VBS.LDAPOUDN
+        If settings.UserManagementTargetGroupCN.Length > 0 Then
+            targetOU = "CN=" & settings.UserManagementTargetGroupCN & "," & settings.LDAPOUDN
         Else
             'Select all users in the root of the OU
             targetOU = ""
@@ -191,7 +191,7 @@ Public Class AccountCleaner
         Dim filter As String
         filter = "(!userAccountControl:1.2.840.113556.1.4.803:=2)"
         ' Leaves out accounts that are already flagged, so repeated runs do not return them again.
-        filter &= "(!memberof=CN=" & VBS.UserManagementPendingDisableGroupCN & "," & VBS.LDAPOUDN & ")"
+        filter &= "(!memberof=CN=" & settings.UserManagementPendingDisableGroupCN & "," & settings.LDAPOUDN & ")"
         filter &= Me.ExcludedGroupsFilter
 
         Dim properties As String
