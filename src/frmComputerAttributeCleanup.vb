@@ -24,7 +24,7 @@ Public Class frmComputerAttributeCleanup
             myCleanupList = New AttributeCleanupList
         End If
         AttributeCleanupListBindingSource.DataSource = myCleanupList
-        ToolStripStatusLabel1.Text = CStr(myCleanupList.Count) & " clean up sets"
+        ToolStripStatusLabel1.Text = myCleanupList.Count & " clean up sets"
     End Sub
     Private Sub btnRunProcess_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRunProcess.Click
         Dim MsgText As String = "Are you sure you want to process all the cleanup sets against the group: " & My.Settings.ComputerManagementTargetGroupCN & "?"
@@ -32,7 +32,7 @@ Public Class frmComputerAttributeCleanup
             ' False applies the changes, while the Preview button passes True to only evaluate.
             ProcessCleans(False)
             ' ToFileTime gives a new tick count each run, so earlier logs are not overwritten.
-            Dim tempFileName As String = System.IO.Path.GetTempPath & "AttributeCleanupLog" & CStr(Date.Now.ToFileTime) & ".txt"
+            Dim tempFileName As String = System.IO.Path.GetTempPath & "AttributeCleanupLog" & Date.Now.ToFileTime & ".txt"
             Dim LogSerializer As New XmlSerializer(GetType(AttributeCleanupResultDetailList))
             Dim writer As New System.IO.StreamWriter(tempFileName)
             ' The log holds every detail row, not just the subset the grid shows.
@@ -73,6 +73,6 @@ Public Class frmComputerAttributeCleanup
         ' source with a filtered copy.
         _FullAttributeCleanupResultDetailList = cleaner.AttributeCleanupResultDetails
         AttributeCleanupResultDetailListBindingSource.DataSource = _FullAttributeCleanupResultDetailList
-        ToolStripStatusLabel1.Text = CStr(results.Count) & " clean up results"
+        ToolStripStatusLabel1.Text = results.Count & " clean up results"
     End Sub
 End Class
